@@ -279,8 +279,13 @@ Public Class Form1
         '-----------------------------------------------
         If (File.Exists(TextBoxLogfile.Text)) Then
             ' The file opens with whatever program the shell associates with its extension.
-            ' Nothing happens when the file does not exist.
-            System.Diagnostics.Process.Start(TextBoxLogfile.Text)
+            ' Nothing happens when the file does not exist. Mono no longer hands a document to
+            ' xdg-open itself, so on Unix xdg-open is started with the file.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                System.Diagnostics.Process.Start("xdg-open", """" & TextBoxLogfile.Text & """")
+            Else
+                System.Diagnostics.Process.Start(TextBoxLogfile.Text)
+            End If
         End If
     End Sub 'ButtonView_Click
 
