@@ -169,8 +169,8 @@ Public Class Form1
         ' pressed.
         ButtonStop.Enabled = bOpened
         ComboBoxPort.Enabled = Not bOpened
-        ComboBoxBaudrate.Enabled = Not bOpened
-        CheckBoxCrc.Enabled = Not bOpened
+        ComboBoxBaudrate.Enabled = Not bOpened AndAlso ComboBoxPort.SelectedIndex <> 0
+        CheckBoxCrc.Enabled = Not bOpened AndAlso ComboBoxPort.SelectedIndex <> 0
         CheckBoxLogData.Enabled = Not bOpened
 
     End Sub 'EnableControls
